@@ -935,7 +935,7 @@ Public Class frmAudioVideoTiming
         End If
     End Sub
 
-    Private Sub lblOffsetSeconds_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lblOffsetSeconds_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblOffsetSeconds.MouseEnter
         tTip.SetToolTip(lblOffsetSeconds, lblOffsetSeconds.Text)
     End Sub
 
