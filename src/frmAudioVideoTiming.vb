@@ -1,7 +1,7 @@
 ''' <summary>
-''' Main form. ffprobe.exe and ffmpeg.exe are run from the application folder. Probing runs on the
-''' UI thread and encoding on bgStart, and both report back only by parsing the tools' stderr text
-''' line by line.
+''' Main form. ffprobe.exe and ffmpeg.exe are run from the application folder. Probing and
+''' encoding (which bgStart hands back to the form's thread) both run on the UI thread, and both
+''' report back only by parsing the tools' stderr text line by line.
 ''' </summary>
 Public Class frmAudioVideoTiming
 
@@ -55,12 +55,8 @@ Public Class frmAudioVideoTiming
     Private Sub source_ProbingExitEvent(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Try
-            ' global_ProbingSuccess is written by the reading loop in source_ProbingInputFile.
-            ' That loop runs on the UI thread and may still be draining stderr when Exited fires
-            ' here on a thread-pool thread. This pause is the only thing that lets the loop's last
-            ' lines land before the flag is read.
-            Threading.Thread.Sleep(500) 'This address the issue of things not being updated in a timely matter
-
+            ' global_ProbingSuccess is written by the reading loop in source_ProbingInputFile,
+            ' which calls this once the loop is done.
             If global_ProbingSuccess = True Then
                 tsBtnStart.Enabled = True
                 tsBtnCancel.Enabled = False
@@ -87,14 +83,13 @@ Public Class frmAudioVideoTiming
     ''' Runs ffprobe on the calling UI thread and blocks until ffprobe closes stderr, with DoEvents
     ''' between lines to keep the form painting. ffprobe writes its report to stderr, the only
     ''' output stream redirected. This sets global_InputDuration, global_ProbingSuccess and the
-    ''' duration labels.
+    ''' duration labels, then reports through source_ProbingExitEvent.
     ''' </summary>
     Public Sub source_ProbingInputFile(ByVal inputCommand As String, ByVal outputTextbox As TextBox, ByVal inputDuration As Object)
         Try
             Dim errorReader As System.IO.StreamReader
             ffmpegProcess = New System.Diagnostics.Process()
             ' A new Process replaces the one in ffmpegProcess, so Cancel now targets this probe.
-            AddHandler ffmpegProcess.Exited, AddressOf source_ProbingExitEvent
             ffmpegProcess.StartInfo.FileName = Application.StartupPath & "\ffprobe.exe"
             ffmpegProcess.StartInfo.Arguments = inputCommand
             ' Exited is raised only when EnableRaisingEvents is True.
@@ -174,9 +169,10 @@ Public Class frmAudioVideoTiming
             global_ProbingSuccess = False
             MessageBox.Show("Please make sure your selecting a valid, and playable video file!" & vbCrLf & vbCrLf & ex.Message, "  Probing Video File", MessageBoxButtons.OK)
         End Try
+        source_ProbingExitEvent(ffmpegProcess, EventArgs.Empty)
     End Sub
     ''' <summary>
-    ''' Runs on bgStart's thread. Reads ffmpeg's stderr for the Duration line and "time=" progress
+    ''' Runs on the UI thread, invoked from bgStart's thread. Reads ffmpeg's stderr for the Duration line and "time=" progress
     ''' lines, updates progress and labels, and sets the canceled and finished flags from known
     ''' error texts.
     ''' </summary>
@@ -191,9 +187,6 @@ Public Class frmAudioVideoTiming
 
             Dim errorReader As System.IO.StreamReader
             ffmpegProcess = New System.Diagnostics.Process()
-            ' encoding_FinishedEvent is raised whenever ffmpeg exits, whether it finished, failed
-            ' or was killed by tsBtnCancel.
-            AddHandler ffmpegProcess.Exited, AddressOf encoding_FinishedEvent
             ffmpegProcess.StartInfo.FileName = Application.StartupPath & "\ffmpeg.exe"
             ffmpegProcess.StartInfo.Arguments = extractionCommand
             ffmpegProcess.EnableRaisingEvents = True
@@ -384,10 +377,8 @@ Public Class frmAudioVideoTiming
             MessageBox.Show(ex.Message, "  Encoding_Main", MessageBoxButtons.OK)
 
         Finally
-            ' This Finally runs on the worker thread and encoding_FinishedEvent's Finally on a
-            ' thread-pool thread, in either order. Both leave Start enabled and Cancel disabled,
-            ' so their order does not matter for the buttons. The bar is filled even when the run
-            ' failed.
+            ' encoding_FinishedEvent runs after this Finally, when bgStart completes. Both leave
+            ' Start enabled and Cancel disabled. The bar is filled even when the run failed.
             tsBtnStart.Enabled = True
             tsBtnCancel.Enabled = False
             tsProgressCtl.Value = tsProgressCtl.Maximum
@@ -395,8 +386,9 @@ Public Class frmAudioVideoTiming
 
     End Sub
     ''' <summary>
-    ''' Runs on a thread-pool thread when ffmpeg exits and turns the two flags into the final status
-    ''' text and prompts.
+    ''' Runs on the UI thread when bgStart completes, after the reading loop has ended, whether
+    ''' ffmpeg finished, failed or was killed by tsBtnCancel, and turns the two flags into the final
+    ''' status text and prompts.
     ''' </summary>
     Private Sub encoding_FinishedEvent(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
@@ -407,10 +399,6 @@ Public Class frmAudioVideoTiming
 
             encoding_StillRunning = False
 
-            ' Same ordering concern as in the probing handler. Both flags are set by the reading
-            ' loop on bgStart's thread, which can still be working on ffmpeg's final summary line
-            ' when Exited is raised.
-            Threading.Thread.Sleep(500) 'This address the issue of things not being updated in a timely matter
             ' With prompts off there is no Exit Sub here. The checks below then run with
             ' encoding_WasCanceled True, so only the first can still fire, and only if
             ' encooding_FinishedCorrectly is True.
@@ -423,7 +411,6 @@ Public Class frmAudioVideoTiming
             End If
 
             If encooding_FinishedCorrectly = True Then
-                Threading.Thread.Sleep(500) 'This address the issue of things not being updated in a timely matter
                 tssLblStatus.Text = "The request has now ended..."
                 If tsMnuShowMessageWhenFinished.Checked Then
                     MessageBox.Show("The operation has now finished!", "  Finished the Encode", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -641,10 +628,8 @@ Public Class frmAudioVideoTiming
     End Sub
 
     Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
-        ' The encoding loop runs on bgStart's worker thread. Both Exited handlers run on a
-        ' thread-pool thread because no SynchronizingObject is set. All of them set control
-        ' properties directly, and with this flag off Windows Forms does not throw on those
-        ' cross-thread accesses.
+        ' The reading loops and their end handlers all run on the form's thread. With this flag
+        ' off Windows Forms does not throw on cross-thread accesses.
         Control.CheckForIllegalCrossThreadCalls = False
 
         '====== Menu Check Marks Section - Start ==================
@@ -710,7 +695,7 @@ Public Class frmAudioVideoTiming
     Private Sub tsBtnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsBtnCancel.Click
         Try
             If Not ffmpegProcess Is Nothing AndAlso Not ffmpegProcess.HasExited Then
-                ' Flags are set before Kill so that encoding_FinishedEvent, raised by the exit,
+                ' Flags are set before Kill so that encoding_FinishedEvent, run when bgStart ends,
                 ' finds the run marked canceled. ffmpegProcess is whichever process was started
                 ' last, probe or encode.
                 encoding_WasCanceled = True
@@ -791,17 +776,18 @@ Public Class frmAudioVideoTiming
     End Sub
 
     ''' <summary>
-    ''' Runs on a thread-pool thread, so the UI stays responsive while ffmpeg runs. The encoding
-    ''' code sets controls directly and relies on CheckForIllegalCrossThreadCalls being off.
+    ''' Runs on a thread-pool thread and hands the encoding back to the form's thread, which keeps
+    ''' painting through the loop's DoEvents; Mono's X11 driver hangs when another thread scrolls
+    ''' the log box or shows a message box.
     ''' </summary>
     Private Sub bgStart_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bgStart.DoWork
-        encoding_StartEncoding(encoding_CommandLine, txtOutput, tsProgressCtl, lblElaspedTime, lblTimeLeft, lblProgress, lblInputDuration)
+        Me.Invoke(New MethodInvoker(Sub() encoding_StartEncoding(encoding_CommandLine, txtOutput, tsProgressCtl, lblElaspedTime, lblTimeLeft, lblProgress, lblInputDuration)))
     End Sub
     Private Sub bgStart_ProgressChanged(ByVal sender As System.Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles bgStart.ProgressChanged
 
     End Sub
     Private Sub bgStart_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgStart.RunWorkerCompleted
-
+        encoding_FinishedEvent(sender, e)
     End Sub
 
     ''' <summary>
