@@ -1,0 +1,70 @@
+''' <summary>
+''' Drives the program's forms from a test on the thread that made them: pumps that thread's
+''' messages and, from a timer on it, answers the message boxes and file dialogs that the forms
+''' open, and runs the steps a test hands it while the form is busy in a reading loop.
+''' </summary>
+Friend NotInheritable Class FormDriver
+    Implements IDisposable
+
+    ''' <summary>Captions of the message boxes answered, in order.</summary>
+    Public ReadOnly Captions As New List(Of String)
+    ''' <summary>The file names that the file dialogs proposed, in order.</summary>
+    Public ReadOnly ProposedNames As New List(Of String)
+    ''' <summary>The paths typed into the next file dialogs.</summary>
+    Public ReadOnly FileNames As New Queue(Of String)
+    Public Answer As DialogResult = DialogResult.OK
+
+    Private ReadOnly steps As New List(Of Tuple(Of Func(Of Boolean), Action))
+    Private ReadOnly answered As New HashSet(Of Form)
+    Private WithEvents tick As New Timer With {.Interval = 50}
+
+    Public Sub New()
+        tick.Start()
+    End Sub
+
+    ''' <summary>Runs action once, from the timer, as soon as condition holds.</summary>
+    Public Sub WhenReady(ByVal condition As Func(Of Boolean), ByVal action As Action)
+        steps.Add(Tuple.Create(condition, action))
+    End Sub
+
+    Public Shared Sub PumpUntil(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 60)
+        Dim deadline As DateTime = DateTime.Now.AddSeconds(seconds)
+        Do Until condition()
+            If DateTime.Now > deadline Then Throw New TimeoutException("The form did not get there in " & seconds & " s")
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+    End Sub
+
+    Private Shared Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
+    End Function
+
+    Private Sub tick_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tick.Tick
+        For Each s As Tuple(Of Func(Of Boolean), Action) In steps.ToArray()
+            If steps.Contains(s) AndAlso s.Item1.Invoke() Then
+                steps.Remove(s)
+                s.Item2.Invoke()
+            End If
+        Next
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+            If answered.Contains(f) Then Continue For
+            Select Case f.GetType().Name
+                Case "MessageBoxForm"
+                    answered.Add(f)
+                    Captions.Add(f.Text)
+                    f.DialogResult = Answer
+                Case "DialogForm"
+                    answered.Add(f)
+                    Dim box As ComboBox = AllControls(f).OfType(Of ComboBox).First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown)
+                    ProposedNames.Add(box.Text)
+                    box.Text = FileNames.Dequeue()
+                    AllControls(f).OfType(Of Button).First(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
+            End Select
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        tick.Dispose()
+    End Sub
+End Class
