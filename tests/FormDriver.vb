@@ -14,17 +14,70 @@ Friend NotInheritable Class FormDriver
     Public ReadOnly FileNames As New Queue(Of String)
     Public Answer As DialogResult = DialogResult.OK
 
+    Private Shared ReadOnly work As New Concurrent.BlockingCollection(Of Action)
+    Private Shared ReadOnly uiThread As Threading.Thread = StartUiThread()
+
     Private ReadOnly steps As New List(Of Tuple(Of Func(Of Boolean), Action))
     Private ReadOnly answered As New HashSet(Of Form)
     Private WithEvents tick As New Timer With {.Interval = 50}
 
+    ''' <summary>Starts from the default options, whatever an earlier test saved.</summary>
     Public Sub New()
+        Global.csSimpleAudioVideoSync.My.MySettings.Default.Reset()
         tick.Start()
     End Sub
 
     ''' <summary>Runs action once, from the timer, as soon as condition holds.</summary>
     Public Sub WhenReady(ByVal condition As Func(Of Boolean), ByVal action As Action)
         steps.Add(Tuple.Create(condition, action))
+    End Sub
+
+    ''' <summary>
+    ''' Runs a test's body on the one thread that makes every form, as the program has one: My.Forms,
+    ''' My.Application and the settings' save on exit are kept per thread.
+    ''' </summary>
+    Public Shared Sub OnUiThread(ByVal body As Action)
+        Dim failure As Exception = Nothing
+        Using done As New Threading.ManualResetEventSlim()
+            work.Add(Sub()
+                         Try
+                             body()
+                         Catch ex As Exception
+                             failure = ex
+                         End Try
+                         done.Set()
+                     End Sub)
+            done.Wait()
+        End Using
+        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
+    End Sub
+
+    Private Shared Function StartUiThread() As Threading.Thread
+        Dim thread As New Threading.Thread(Sub()
+                                               For Each item As Action In work.GetConsumingEnumerable()
+                                                   item()
+                                               Next
+                                           End Sub) With {.IsBackground = True}
+        thread.SetApartmentState(Threading.ApartmentState.STA)
+        thread.Start()
+        Return thread
+    End Function
+
+    ''' <summary>Select Source through its Open dialog; the probe runs before this returns.</summary>
+    Public Sub ChooseSource(ByVal form As frmAudioVideoTiming, ByVal path As String)
+        FileNames.Enqueue(path)
+        form.tsBtnSource.PerformClick()
+    End Sub
+
+    Public Sub ChooseDestination(ByVal form As frmAudioVideoTiming, ByVal path As String)
+        FileNames.Enqueue(path)
+        form.tsBtnDestination.PerformClick()
+    End Sub
+
+    ''' <summary>Start, then pump until bgStart has completed and the end handler has run.</summary>
+    Public Shared Sub Encode(ByVal form As frmAudioVideoTiming)
+        form.tsBtnStart.PerformClick()
+        PumpUntil(Function() Not form.bgStart.IsBusy, 180)
     End Sub
 
     Public Shared Sub PumpUntil(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 60)
