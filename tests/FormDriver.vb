@@ -19,12 +19,18 @@ Friend NotInheritable Class FormDriver
 
     Private ReadOnly steps As New List(Of Tuple(Of Func(Of Boolean), Action))
     Private ReadOnly answered As New HashSet(Of Form)
-    Private WithEvents tick As New Timer With {.Interval = 50}
+    ''' <summary>
+    ''' Two timers: Mono does not fire a timer again while its Tick is running, and a step may open a
+    ''' message box that the other one has to answer.
+    ''' </summary>
+    Private WithEvents stepper As New Timer With {.Interval = 50}
+    Private WithEvents answerer As New Timer With {.Interval = 50}
 
     ''' <summary>Starts from the default options, whatever an earlier test saved.</summary>
     Public Sub New()
         Global.csSimpleAudioVideoSync.My.MySettings.Default.Reset()
-        tick.Start()
+        stepper.Start()
+        answerer.Start()
     End Sub
 
     ''' <summary>Runs action once, from the timer, as soon as condition holds.</summary>
@@ -93,13 +99,16 @@ Friend NotInheritable Class FormDriver
         Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
     End Function
 
-    Private Sub tick_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tick.Tick
+    Private Sub stepper_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles stepper.Tick
         For Each s As Tuple(Of Func(Of Boolean), Action) In steps.ToArray()
             If steps.Contains(s) AndAlso s.Item1.Invoke() Then
                 steps.Remove(s)
                 s.Item2.Invoke()
             End If
         Next
+    End Sub
+
+    Private Sub answerer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles answerer.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
             If answered.Contains(f) Then Continue For
             Select Case f.GetType().Name
@@ -118,6 +127,7 @@ Friend NotInheritable Class FormDriver
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        tick.Dispose()
+        stepper.Dispose()
+        answerer.Dispose()
     End Sub
 End Class
