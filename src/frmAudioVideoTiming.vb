@@ -716,7 +716,7 @@ Public Class frmAudioVideoTiming
         Dim opf As New OpenFileDialog
 
         opf.Title = "Select the Source Video to Extract your Thumbnails from."
-        opf.Filter = "Supported Video Files (*.avi,*.dv,*.flv,*.jpg,*.mov,*.m4a,*.m4v,*.mp4,*.mpeg*.mpg,*.png,*.vob,*.wmv)|*.avi;*.dv;*.flv;*.jpg;*.mov;*.m4a;m4v;*.mp4;*.mpeg;*.mpg;*.png;*.vob;*.wmv|All Files (*.*)|*.*"
+        opf.Filter = "Supported Video Files (*.avi,*.dv,*.flv,*.jpg,*.mov,*.m4a,*.m4v,*.mp4,*.mpeg*.mpg,*.png,*.vob,*.wmv)|*.avi;*.dv;*.flv;*.jpg;*.mov;*.m4a;*.m4v;*.mp4;*.mpeg;*.mpg;*.png;*.vob;*.wmv|All Files (*.*)|*.*"
 
         If opf.ShowDialog = Windows.Forms.DialogResult.OK Then
             videoSource_PathAndFilename = opf.FileName
@@ -744,7 +744,7 @@ Public Class frmAudioVideoTiming
                 .DefaultExt = System.IO.Path.GetExtension(videoSource_PathAndFilename)
                 .AddExtension = True
                 .Title = "Select the Folder, Filename, and File Extension to save your adjusted/fixed video to."
-                .Filter = "Supported Video Files (*.avi,*.dv,*.flv,*.mov,*.m4a,*.m4v,*.mp4,*.mpeg*.mpg,*.vob,*.wmv)|*.avi;*.dv;*.flv;*.mov;*.m4a;m4v;*.mp4;*.mpeg;*.mpg;*.vob;*.wmv|All Files (*.*)|*.*"
+                .Filter = "Supported Video Files (*.avi,*.dv,*.flv,*.mov,*.m4a,*.m4v,*.mp4,*.mpeg*.mpg,*.vob,*.wmv)|*.avi;*.dv;*.flv;*.mov;*.m4a;*.m4v;*.mp4;*.mpeg;*.mpg;*.vob;*.wmv|All Files (*.*)|*.*"
 
                 ' Before any destination is chosen, the path is Nothing: GetDirectoryName returns
                 ' Nothing and DirectoryExists is False, so the name comes from the source.
