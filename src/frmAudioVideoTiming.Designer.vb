@@ -8,6 +8,9 @@ Partial Class frmAudioVideoTiming
         Try
             If disposing AndAlso components IsNot Nothing Then
                 components.Dispose()
+                ' Mono's NotifyIcon does not join the container it is given, so it is disposed here;
+                ' left to its finalizer, it fails at exit on the closed X connection.
+                nIcon.Dispose()
             End If
         Finally
             MyBase.Dispose(disposing)

@@ -26,9 +26,16 @@ Friend NotInheritable Class FormDriver
     Private WithEvents stepper As New Timer With {.Interval = 50}
     Private WithEvents answerer As New Timer With {.Interval = 50}
 
-    ''' <summary>Starts from the default options, whatever an earlier test saved.</summary>
+    ''' <summary>
+    ''' Starts from the default options, whatever an earlier test or run saved (Mono's Reset leaves
+    ''' the saved values in place).
+    ''' </summary>
     Public Sub New()
-        Global.csSimpleAudioVideoSync.My.MySettings.Default.Reset()
+        Dim settings As Global.csSimpleAudioVideoSync.My.MySettings = Global.csSimpleAudioVideoSync.My.MySettings.Default
+        For Each setting As Configuration.SettingsProperty In settings.Properties
+            settings(setting.Name) = ComponentModel.TypeDescriptor.GetConverter(setting.PropertyType).ConvertFromInvariantString(CStr(setting.DefaultValue))
+        Next
+        settings.Save()
         stepper.Start()
         answerer.Start()
     End Sub
