@@ -172,9 +172,9 @@ Public Class frmAudioVideoTiming
         source_ProbingExitEvent(ffmpegProcess, EventArgs.Empty)
     End Sub
     ''' <summary>
-    ''' Runs on the UI thread, invoked from bgStart's thread. Reads ffmpeg's stderr for the Duration line and "time=" progress
-    ''' lines, updates progress and labels, and sets the canceled and finished flags from known
-    ''' error texts.
+    ''' Runs on the UI thread, invoked from bgStart's thread. Reads ffmpeg's stderr for the Duration
+    ''' line and "time=" progress lines, updates progress and labels, and sets the canceled and
+    ''' finished flags from known error texts.
     ''' </summary>
     Private Sub encoding_StartEncoding(ByVal extractionCommand As String, ByVal outputTextbox As TextBox, ByVal progressCtll As Object, ByVal elaspedTimeLabel As Label, ByVal timeLeftLabel As Label, ByVal ppositionLabell As Object, ByVal inputDurationn As Object)
         Try
