@@ -673,7 +673,7 @@ Public Class frmAudioVideoTiming
             ' text before it ending in one: either "0:1 " or the trailing space of audioBitDepth.
             ' A field left at Nothing joins as an empty string, and -y overwrites an existing
             ' destination without asking.
-            encoding_CommandLine = "-sameq -i " & videoSource_PathFormatted & " -itsoffset " & audioOffSet_Seconds & " -i " & videoSource_PathFormatted & " -map 1:0 -map 0:1 " & audioBitDepth & audioSampleRate & audioChannels & " -y " & videoDestination_PathFormatted
+            encoding_CommandLine = "-sameq -i " & videoSource_PathFormatted & " -itsoffset " & audioOffSet_Seconds.ToString(Globalization.CultureInfo.InvariantCulture) & " -i " & videoSource_PathFormatted & " -map 1:0 -map 0:1 " & audioBitDepth & audioSampleRate & audioChannels & " -y " & videoDestination_PathFormatted
             If encoding_CommandLine = Nothing Then
                 Exit Sub
             End If

@@ -22,26 +22,33 @@ Public Class EncodingTests
     End Sub
 
     <Theory>
-    <InlineData(1, 500)>
-    <InlineData(-1, -500)>
-    Public Sub EncodeMovesTheVideoAgainstTheAudioByTheOffset(ByVal seconds As Integer, ByVal milliseconds As Integer)
+    <InlineData(1, 500, "")>
+    <InlineData(-1, -500, "")>
+    <InlineData(1, 500, "de-DE")>
+    Public Sub EncodeMovesTheVideoAgainstTheAudioByTheOffset(ByVal seconds As Integer, ByVal milliseconds As Integer, ByVal culture As String)
         FormDriver.OnUiThread(
             Sub()
                 Dim destination As String = Clips.NewPath("moved.mp4")
-                Using form As New frmAudioVideoTiming(), driver As New FormDriver()
-                    form.Show()
-                    form.tsMnuShowMessageWhenFinished.Checked = True
-                    driver.ChooseSource(form, Clips.Short6s)
-                    driver.ChooseDestination(form, destination)
-                    form.numAudioOffsetSeconds.Value = seconds
-                    form.numAudioOffsetMS.Value = milliseconds
-                    FormDriver.Encode(form)
-                    Assert.Equal("The request has now ended...", form.tssLblStatus.Text)
-                    Assert.Equal({"  Finished the Encode"}, driver.Captions)
-                    Assert.True(form.tsBtnStart.Enabled)
-                    Assert.False(form.tsBtnCancel.Enabled)
-                    Assert.Equal(form.tsProgressCtl.Maximum, form.tsProgressCtl.Value)
-                End Using
+                Dim before As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+                Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo(culture)
+                Try
+                    Using form As New frmAudioVideoTiming(), driver As New FormDriver()
+                        form.Show()
+                        form.tsMnuShowMessageWhenFinished.Checked = True
+                        driver.ChooseSource(form, Clips.Short6s)
+                        driver.ChooseDestination(form, destination)
+                        form.numAudioOffsetSeconds.Value = seconds
+                        form.numAudioOffsetMS.Value = milliseconds
+                        FormDriver.Encode(form)
+                        Assert.Equal("The request has now ended...", form.tssLblStatus.Text)
+                        Assert.Equal({"  Finished the Encode"}, driver.Captions)
+                        Assert.True(form.tsBtnStart.Enabled)
+                        Assert.False(form.tsBtnCancel.Enabled)
+                        Assert.Equal(form.tsProgressCtl.Maximum, form.tsProgressCtl.Value)
+                    End Using
+                Finally
+                    Threading.Thread.CurrentThread.CurrentCulture = before
+                End Try
                 Dim expected As Double = Val(Clips.Probe(Clips.Short6s, "v", "duration")) + seconds + milliseconds / 1000
                 Assert.InRange(Val(Clips.Probe(destination, "v", "duration")), expected - 0.25, expected + 0.25)
             End Sub)
