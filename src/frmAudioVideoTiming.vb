@@ -179,10 +179,11 @@ Public Class frmAudioVideoTiming
     Private Sub encoding_StartEncoding(ByVal extractionCommand As String, ByVal outputTextbox As TextBox, ByVal progressCtll As Object, ByVal elaspedTimeLabel As Label, ByVal timeLeftLabel As Label, ByVal ppositionLabell As Object, ByVal inputDurationn As Object)
         Try
 
-            ' Only the finished flag is reset per run. encoding_WasCanceled keeps its value from
-            ' the previous run until a summary or error line below changes it, and
-            ' encoding_FinishedEvent reads both.
+            ' Both flags are reset per run, so a run canceled before does not mark this one
+            ' canceled. The summary and error lines below set them, and encoding_FinishedEvent
+            ' reads both.
             encooding_FinishedCorrectly = False
+            encoding_WasCanceled = False
 
 
             Dim errorReader As System.IO.StreamReader
