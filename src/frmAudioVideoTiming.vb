@@ -86,8 +86,11 @@ Public Class frmAudioVideoTiming
     ''' duration labels, then reports through source_ProbingExitEvent.
     ''' </summary>
     Public Sub source_ProbingInputFile(ByVal inputCommand As String, ByVal outputTextbox As TextBox, ByVal inputDuration As Object)
+        Dim errorReader As System.IO.StreamReader = Nothing
         Try
-            Dim errorReader As System.IO.StreamReader
+            ' Dispose releases the previous process's handle; it neither stops that process nor
+            ' closes its reader.
+            If Not ffmpegProcess Is Nothing Then ffmpegProcess.Dispose()
             ffmpegProcess = New System.Diagnostics.Process()
             ' A new Process replaces the one in ffmpegProcess, so Cancel now targets this probe.
             ffmpegProcess.StartInfo.FileName = Application.StartupPath & "\ffprobe.exe"
@@ -167,6 +170,7 @@ Public Class frmAudioVideoTiming
 
         Catch ex As Exception
             global_ProbingSuccess = False
+            If Not errorReader Is Nothing Then errorReader.Close()
             MessageBox.Show("Please make sure your selecting a valid, and playable video file!" & vbCrLf & vbCrLf & ex.Message, "  Probing Video File", MessageBoxButtons.OK)
         End Try
         source_ProbingExitEvent(ffmpegProcess, EventArgs.Empty)
@@ -177,6 +181,7 @@ Public Class frmAudioVideoTiming
     ''' finished flags from known error texts.
     ''' </summary>
     Private Sub encoding_StartEncoding(ByVal extractionCommand As String, ByVal outputTextbox As TextBox, ByVal progressCtll As Object, ByVal elaspedTimeLabel As Label, ByVal timeLeftLabel As Label, ByVal ppositionLabell As Object, ByVal inputDurationn As Object)
+        Dim errorReader As System.IO.StreamReader = Nothing
         Try
 
             ' Both flags are reset per run, so a run canceled before does not mark this one
@@ -186,7 +191,7 @@ Public Class frmAudioVideoTiming
             encoding_WasCanceled = False
 
 
-            Dim errorReader As System.IO.StreamReader
+            If Not ffmpegProcess Is Nothing Then ffmpegProcess.Dispose()
             ffmpegProcess = New System.Diagnostics.Process()
             ffmpegProcess.StartInfo.FileName = Application.StartupPath & "\ffmpeg.exe"
             ffmpegProcess.StartInfo.Arguments = extractionCommand
@@ -374,6 +379,7 @@ Public Class frmAudioVideoTiming
             ' this run as failed or canceled.
             encoding_WasCanceled = True
             encooding_FinishedCorrectly = False
+            If Not errorReader Is Nothing Then errorReader.Close()
             tsBtnCancel.PerformClick() 'This should probably call the ending\cancel procedure
             MessageBox.Show(ex.Message, "  Encoding_Main", MessageBoxButtons.OK)
 
