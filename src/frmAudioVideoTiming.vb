@@ -320,8 +320,8 @@ Public Class frmAudioVideoTiming
                 End If
 
                 ' ffmpeg's closing summary ("video:...kB audio:...kB ... global headers:...kB") is
-                ' the only line that marks success. It is also the only place this method clears
-                ' encoding_WasCanceled.
+                ' the only line that marks success. It is also the only line that clears
+                ' encoding_WasCanceled after the start of the run.
                 If msgLine.Contains("video:") AndAlso msgLine.Contains("global headers:") Then
                     encooding_FinishedCorrectly = True
                     encoding_WasCanceled = False
