@@ -22,8 +22,8 @@ Public Class frmAudioVideoTiming
     Private Event extraction_ErrorEvent(ByVal errorMessage As String)
     Private Event extraction_FinishedExtraction(ByVal errorMessage As String)
     Private encoding_WasCanceled As Boolean = False
-    Private encoding_StillRunning As Boolean = False 'Similar to encooding_Finished Correctly
-    Private encooding_FinishedCorrectly As Boolean 'Similar to encoding_StillRunning
+    Private encoding_StillRunning As Boolean = False 'Similar to encoding_FinishedCorrectly
+    Private encoding_FinishedCorrectly As Boolean 'Similar to encoding_StillRunning
     ''' <summary>
     ''' Whole seconds, set with Int; the duration also becomes tsProgressCtl.Maximum.
     ''' </summary>
@@ -187,7 +187,7 @@ Public Class frmAudioVideoTiming
             ' Both flags are reset per run, so a run canceled before does not mark this one
             ' canceled. The summary and error lines below set them, and encoding_FinishedEvent
             ' reads both.
-            encooding_FinishedCorrectly = False
+            encoding_FinishedCorrectly = False
             encoding_WasCanceled = False
 
 
@@ -323,9 +323,9 @@ Public Class frmAudioVideoTiming
                 ' the only line that marks success. It is also the only line that clears
                 ' encoding_WasCanceled after the start of the run.
                 If msgLine.Contains("video:") AndAlso msgLine.Contains("global headers:") Then
-                    encooding_FinishedCorrectly = True
+                    encoding_FinishedCorrectly = True
                     encoding_WasCanceled = False
-                    encooding_FinishedCorrectly = True
+                    encoding_FinishedCorrectly = True
                 ElseIf msgLine.Contains("Invalid data found when processing input") Then
                     encoding_WasCanceled = True
                     MessageBox.Show("Be sure your selecting a valid source file!", "  Invalid Data Found...", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -346,28 +346,28 @@ Public Class frmAudioVideoTiming
                     MessageBox.Show("The watermark/logo image looks like its bigger than the size of the video frame! Try using a smaller watermark\logo image...", "  Overlay is not within the main area...", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 ElseIf msgLine.Contains("output file must be specified") Then
                     encoding_WasCanceled = True
-                    encooding_FinishedCorrectly = False
+                    encoding_FinishedCorrectly = False
                     MessageBox.Show("Make sure you set a 'Save To...' location with the path, filename, and extension for your new video file first! Also the extension you specify for your new file will be the type of video that is encoded! It will actually convert your new video to the format you specify as the file extension!" & vbCrLf & vbCrLf & "For Example: If the video you selected is an .MP4 video, and you specify the 'Save To...' path and filename with the .AVI extension (For instance c:\videos\myNewFile.avi), then it will encode your new video as an AVI video file format!", "  Output file must be specified", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                    encooding_FinishedCorrectly = False
+                    encoding_FinishedCorrectly = False
                 ElseIf msgLine.Contains("could not find codec parameters") Then
                     encoding_WasCanceled = True
-                    encooding_FinishedCorrectly = False
+                    encoding_FinishedCorrectly = False
                     MessageBox.Show("You need to make sure your selecting a valid video file!", "  Could not find Codec Parameters...", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                    encooding_FinishedCorrectly = False
+                    encoding_FinishedCorrectly = False
                 ElseIf msgLine.Contains("No such file or directory") Then
                     encoding_WasCanceled = True
-                    encooding_FinishedCorrectly = False
+                    encoding_FinishedCorrectly = False
                     MessageBox.Show("You need to select a video file and make sure its not corrupted!", "  No such file or directory", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 ElseIf msgLine.Contains("does not contain any stream") Then
                     encoding_WasCanceled = True
-                    encooding_FinishedCorrectly = False
+                    encoding_FinishedCorrectly = False
                     MessageBox.Show("Make sure your selecting a valid video file!", "  Does Not contain any stream...", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                    encooding_FinishedCorrectly = False
+                    encoding_FinishedCorrectly = False
                 ElseIf msgLine.Contains("matches no streams") Then
                     encoding_WasCanceled = True
-                    encooding_FinishedCorrectly = False
+                    encoding_FinishedCorrectly = False
                     MessageBox.Show("Please be sure your selecting a valid video file that contains audio and video!", "  Matches no streams...", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                    encooding_FinishedCorrectly = False
+                    encoding_FinishedCorrectly = False
                 End If
 
             Loop Until errorReader.EndOfStream
@@ -378,7 +378,7 @@ Public Class frmAudioVideoTiming
             ' The flags are set before Cancel is pressed so that encoding_FinishedEvent reports
             ' this run as failed or canceled.
             encoding_WasCanceled = True
-            encooding_FinishedCorrectly = False
+            encoding_FinishedCorrectly = False
             If Not errorReader Is Nothing Then errorReader.Close()
             tsBtnCancel.PerformClick() 'This should probably call the ending\cancel procedure
             MessageBox.Show(ex.Message, "  Encoding_Main", MessageBoxButtons.OK)
@@ -408,7 +408,7 @@ Public Class frmAudioVideoTiming
 
             ' With prompts off there is no Exit Sub here. The checks below then run with
             ' encoding_WasCanceled True, so only the first can still fire, and only if
-            ' encooding_FinishedCorrectly is True.
+            ' encoding_FinishedCorrectly is True.
             If encoding_WasCanceled = True Then
                 tssLblStatus.Text = "Your request has been canceled!"
                 If tsMnuDisplayAllPrompts.Checked Then
@@ -417,12 +417,12 @@ Public Class frmAudioVideoTiming
                 End If
             End If
 
-            If encooding_FinishedCorrectly = True Then
+            If encoding_FinishedCorrectly = True Then
                 tssLblStatus.Text = "The request has now ended..."
                 If tsMnuShowMessageWhenFinished.Checked Then
                     MessageBox.Show("The operation has now finished!", "  Finished the Encode", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
-            ElseIf (encoding_WasCanceled = False) AndAlso (encooding_FinishedCorrectly = False) Then
+            ElseIf (encoding_WasCanceled = False) AndAlso (encoding_FinishedCorrectly = False) Then
                 tssLblStatus.Text = "Your operation may Not have finished properly"
                 If tsMnuDisplayAllPrompts.Checked Then
                     MessageBox.Show("Hmmm, the process looks to have failed...", "  Operation Failed", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -447,7 +447,7 @@ Public Class frmAudioVideoTiming
         ' arguments, lets an Lsize line clear encoding_WasCanceled, and does not press Cancel on
         ' an exception.
         Try
-            encooding_FinishedCorrectly = False
+            encoding_FinishedCorrectly = False
 
 
             Dim errorReader As System.IO.StreamReader
@@ -558,9 +558,9 @@ Public Class frmAudioVideoTiming
                 End If
 
                 If msgLine.Contains("video:") AndAlso msgLine.Contains("global headers:") Then
-                    encooding_FinishedCorrectly = True
+                    encoding_FinishedCorrectly = True
                     encoding_WasCanceled = False
-                    encooding_FinishedCorrectly = True
+                    encoding_FinishedCorrectly = True
                 ElseIf msgLine.Contains("Invalid data found when processing input") Then
                     encoding_WasCanceled = True
                     MessageBox.Show("Be sure your selecting a valid source file!", "  Invalid Data Found...", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -581,28 +581,28 @@ Public Class frmAudioVideoTiming
                     MessageBox.Show("The watermark/logo image looks like its bigger than the size of the video frame! Try using a smaller watermark\logo image...", "  Overlay is not within the main area...", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 ElseIf msgLine.Contains("output file must be specified") Then
                     encoding_WasCanceled = True
-                    encooding_FinishedCorrectly = False
+                    encoding_FinishedCorrectly = False
                     MessageBox.Show("Make sure you set a 'Save To...' location with the path, filename, and extension for your new video file first! Also the extension you specify for your new file will be the type of video that is encoded! It will actually convert your new video to the format you specify as the file extension!" & vbCrLf & vbCrLf & "For Example: If the video you selected is an .MP4 video, and you specify the 'Save To...' path and filename with the .AVI extension (For instance c:\videos\myNewFile.avi), then it will encode your new video as an AVI video file format!", "  Output file must be specified", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                    encooding_FinishedCorrectly = False
+                    encoding_FinishedCorrectly = False
                 ElseIf msgLine.Contains("could not find codec parameters") Then
                     encoding_WasCanceled = True
-                    encooding_FinishedCorrectly = False
+                    encoding_FinishedCorrectly = False
                     MessageBox.Show("You need to make sure your selecting a valid video file!", "  Could not find Codec Parameters...", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                    encooding_FinishedCorrectly = False
+                    encoding_FinishedCorrectly = False
                 ElseIf msgLine.Contains("No such file or directory") Then
                     encoding_WasCanceled = True
-                    encooding_FinishedCorrectly = False
+                    encoding_FinishedCorrectly = False
                     MessageBox.Show("You need to select a video file and make sure its not corrupted!", "  No such file or directory", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 ElseIf msgLine.Contains("does not contain any stream") Then
                     encoding_WasCanceled = True
-                    encooding_FinishedCorrectly = False
+                    encoding_FinishedCorrectly = False
                     MessageBox.Show("Make sure your selecting a valid video file!", "  Does Not contain any stream...", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                    encooding_FinishedCorrectly = False
+                    encoding_FinishedCorrectly = False
                 ElseIf msgLine.Contains("matches no streams") Then
                     encoding_WasCanceled = True
-                    encooding_FinishedCorrectly = False
+                    encoding_FinishedCorrectly = False
                     MessageBox.Show("Please be sure your selecting a valid video file that contains audio!", "  Matches no streams...", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                    encooding_FinishedCorrectly = False
+                    encoding_FinishedCorrectly = False
                 End If
 
             Loop Until errorReader.EndOfStream
@@ -610,7 +610,7 @@ Public Class frmAudioVideoTiming
 
 
         Catch ex As Exception
-            encooding_FinishedCorrectly = False
+            encoding_FinishedCorrectly = False
             MessageBox.Show(ex.Message, "  Encoding_Main", MessageBoxButtons.OK)
 
         Finally
@@ -706,7 +706,7 @@ Public Class frmAudioVideoTiming
                 ' finds the run marked canceled. ffmpegProcess is whichever process was started
                 ' last, probe or encode.
                 encoding_WasCanceled = True
-                encooding_FinishedCorrectly = False
+                encoding_FinishedCorrectly = False
                 ffmpegProcess.Kill()
                 RaiseEvent extraction_ErrorEvent("Use canceled the extraction process")
             End If
