@@ -118,9 +118,9 @@ Public Class frmAudioVideoTiming
                 ' line with no comma gives IndexOf -1 and a negative Substring length; that throws
                 ' into the Catch and marks the probe failed.
                 If LCase(msgLine).Contains(LCase("duration:")) Then
-                    Dim x As Integer = 0
-                    x = msgLine.IndexOf(",")
-                    Dim y As String = msgLine.Substring(12, x - 12)
+                    Dim commaIndex As Integer = 0
+                    commaIndex = msgLine.IndexOf(",")
+                    Dim durationText As String = msgLine.Substring(12, commaIndex - 12)
                     Dim input_Hours As String
                     Dim input_Minutes As String
                     Dim input_MilliSeconds As String
@@ -129,18 +129,18 @@ Public Class frmAudioVideoTiming
                     ' Example: "00:01:23.45" parses to 1 min 23.45 s. Its ToString is
                     ' "00:01:23.4500000", and splitting on "0000" shows "00:01:23.45". A
                     ' whole-second value prints with no fraction and is shown unchanged.
-                    If TimeSpan.TryParse(y, global_InputDuration) = True Then 'Try to parse the value
-                        Dim vv() As String = Split(global_InputDuration.ToString, "0000")
-                        lblInputDuration.Text = "Duration: " & vv.GetValue(0).ToString
-                        tssLblLength.Text = "Length: " & vv.GetValue(0).ToString
+                    If TimeSpan.TryParse(durationText, global_InputDuration) = True Then 'Try to parse the value
+                        Dim durationParts() As String = Split(global_InputDuration.ToString, "0000")
+                        lblInputDuration.Text = "Duration: " & durationParts.GetValue(0).ToString
+                        tssLblLength.Text = "Length: " & durationParts.GetValue(0).ToString
 
                     ElseIf global_InputDuration.TotalMilliseconds <= 0 Then 'if parsing fails resort to manual extraction
 
                         ' Val turns each part into a number, so leading zeros are dropped:
                         ' "00:01:23.45" is shown as "0:1:23.45".
-                        input_Hours = Val((y.Substring(0, 2)))
-                        input_Minutes = Val((y.Substring(3, 2)))
-                        input_MilliSeconds = Val((y.Substring(6, 5))).ToString
+                        input_Hours = Val((durationText.Substring(0, 2)))
+                        input_Minutes = Val((durationText.Substring(3, 2)))
+                        input_MilliSeconds = Val((durationText.Substring(6, 5))).ToString
                         lblInputDuration.Text = "Duration: " & input_Hours & ":" & input_Minutes & ":" & input_MilliSeconds
                     Else
                         MessageBox.Show("I am not able to detect the duration of the video. Not much else I can do! :)", "  Duration Detection, a No Go", MessageBoxButtons.OK)
@@ -180,7 +180,7 @@ Public Class frmAudioVideoTiming
     ''' line and "time=" progress lines, updates progress and labels, and sets the canceled and
     ''' finished flags from known error texts.
     ''' </summary>
-    Private Sub encoding_StartEncoding(ByVal extractionCommand As String, ByVal outputTextbox As TextBox, ByVal progressCtll As Object, ByVal elaspedTimeLabel As Label, ByVal timeLeftLabel As Label, ByVal ppositionLabell As Object, ByVal inputDurationn As Object)
+    Private Sub encoding_StartEncoding(ByVal extractionCommand As String, ByVal outputTextbox As TextBox, ByVal progressCtl As Object, ByVal elaspedTimeLabel As Label, ByVal timeLeftLabel As Label, ByVal positionLabel As Object, ByVal inputDuration As Object)
         Dim errorReader As System.IO.StreamReader = Nothing
         Try
 
@@ -223,17 +223,17 @@ Public Class frmAudioVideoTiming
                 ' start: 0.000000, bitrate: 1205 kb/s" splits on ", " and then on "duration:" to
                 ' give "00:01:23.45".
                 If LCase(msgLine).Contains("duration:") Then
-                    Dim xx() As String = Split(LCase(LTrim(msgLine)), ", ")
-                    xx = Split(xx.GetValue(0).ToString, "duration:")
-                    probe_DurationInTimeSpanFormat = Trim(xx.GetValue(1).ToString)
+                    Dim lineParts() As String = Split(LCase(LTrim(msgLine)), ", ")
+                    lineParts = Split(lineParts.GetValue(0).ToString, "duration:")
+                    probe_DurationInTimeSpanFormat = Trim(lineParts.GetValue(1).ToString)
 
                     If TimeSpan.TryParse(probe_DurationInTimeSpanFormat, input_DurationPFF) = True Then 'Try to parse the value
                         tsBtnCancel.Enabled = True
 
 
-                        Dim vv() As String = Split(input_DurationPFF.ToString, "0000")
+                        Dim durationParts() As String = Split(input_DurationPFF.ToString, "0000")
 
-                        tssLblLength.Text = "Length: " & vv.GetValue(0).ToString
+                        tssLblLength.Text = "Length: " & durationParts.GetValue(0).ToString
                     ElseIf input_DurationPFF.TotalMilliseconds <= 0 Then 'if parsing fails resort to manual extraction
 
                         tsBtnCancel.Enabled = True
@@ -268,8 +268,8 @@ Public Class frmAudioVideoTiming
                     Dim positionDescrip As Array = Split(msgLine.Substring(time_Indexlocation), " ")
                     Dim position As String
 
-                    Dim rEPosition As Array = Split(positionDescrip.GetValue(0).ToString, "=")
-                    position = rEPosition.GetValue(1).ToString
+                    Dim positionParts As Array = Split(positionDescrip.GetValue(0).ToString, "=")
+                    position = positionParts.GetValue(1).ToString
                     Dim getPosition As TimeSpan 'Used for the Parse
 
                     ' If the parse fails, the position keeps its previous value.
@@ -285,7 +285,7 @@ Public Class frmAudioVideoTiming
                     Else
                         ' Example: 66 of 83 seconds gives 0.795..., shown as 79%.
                         tsLblProgress.Text = "Progress: " & Int(Val(video_EncodingPositionInSeconds / video_EncodingDurationInSeconds) * 100) & "%"
-                        tssLblInternalPosition.Text = "Position: " & rEPosition.GetValue(1).ToString
+                        tssLblInternalPosition.Text = "Position: " & positionParts.GetValue(1).ToString
                     End If
                 End If
 
@@ -442,7 +442,7 @@ Public Class frmAudioVideoTiming
     End Sub
 
     'OLD
-    Private Sub encoding_StartEncodingOLD(ByVal extractionCommand As String, ByVal outputTextbox As TextBox, ByVal progressCtll As Object, ByVal elaspedTimeLabel As Label, ByVal timeLeftLabel As Label, ByVal ppositionLabell As Object, ByVal inputDurationn As Object)
+    Private Sub encoding_StartEncodingOLD(ByVal extractionCommand As String, ByVal outputTextbox As TextBox, ByVal progressCtl As Object, ByVal elaspedTimeLabel As Label, ByVal timeLeftLabel As Label, ByVal positionLabel As Object, ByVal inputDuration As Object)
         ' Same parsing as encoding_StartEncoding. It also writes lblProgress and the label
         ' arguments, lets an Lsize line clear encoding_WasCanceled, and does not press Cancel on
         ' an exception.
@@ -479,17 +479,17 @@ Public Class frmAudioVideoTiming
                 outputTextbox.AppendText(msgLine & vbCrLf)
 
                 If LCase(msgLine).Contains("duration:") Then
-                    Dim xx() As String = Split(LCase(LTrim(msgLine)), ", ")
-                    xx = Split(xx.GetValue(0).ToString, "duration:")
-                    probe_DurationInTimeSpanFormat = Trim(xx.GetValue(1).ToString)
+                    Dim lineParts() As String = Split(LCase(LTrim(msgLine)), ", ")
+                    lineParts = Split(lineParts.GetValue(0).ToString, "duration:")
+                    probe_DurationInTimeSpanFormat = Trim(lineParts.GetValue(1).ToString)
 
                     If TimeSpan.TryParse(probe_DurationInTimeSpanFormat, input_DurationPFF) = True Then 'Try to parse the value
                         tsBtnCancel.Enabled = True
 
 
-                        Dim vv() As String = Split(input_DurationPFF.ToString, "0000")
+                        Dim durationParts() As String = Split(input_DurationPFF.ToString, "0000")
 
-                        tssLblLength.Text = "Length: " & vv.GetValue(0).ToString
+                        tssLblLength.Text = "Length: " & durationParts.GetValue(0).ToString
                     ElseIf input_DurationPFF.TotalMilliseconds <= 0 Then 'if parsing fails resort to manual extraction
 
                         tsBtnCancel.Enabled = True
@@ -518,8 +518,8 @@ Public Class frmAudioVideoTiming
                     Dim positionDescrip As Array = Split(msgLine.Substring(time_Indexlocation), " ")
                     Dim position As String
 
-                    Dim rEPosition As Array = Split(positionDescrip.GetValue(0).ToString, "=")
-                    position = rEPosition.GetValue(1).ToString
+                    Dim positionParts As Array = Split(positionDescrip.GetValue(0).ToString, "=")
+                    position = positionParts.GetValue(1).ToString
                     Dim getPosition As TimeSpan 'Used for the Parse
 
                     If TimeSpan.TryParse(position, getPosition) = True Then
@@ -531,7 +531,7 @@ Public Class frmAudioVideoTiming
                     Else
                         lblProgress.Text = "Progress: " & Int(Val(video_EncodingPositionInSeconds / video_EncodingDurationInSeconds) * 100) & "%"
                         tsLblProgress.Text = "Progress: " & Int(Val(video_EncodingPositionInSeconds / video_EncodingDurationInSeconds) * 100) & "%"
-                        tssLblInternalPosition.Text = "Position: " & rEPosition.GetValue(1).ToString
+                        tssLblInternalPosition.Text = "Position: " & positionParts.GetValue(1).ToString
                     End If
                 End If
 
@@ -746,8 +746,8 @@ Public Class frmAudioVideoTiming
     End Sub
     Private Sub tsBtnDestination_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsBtnDestination.Click
         Try
-            Dim opf As New SaveFileDialog
-            With opf
+            Dim sfd As New SaveFileDialog
+            With sfd
                 .DefaultExt = System.IO.Path.GetExtension(videoSource_PathAndFilename)
                 .AddExtension = True
                 .Title = "Select the Folder, Filename, and File Extension to save your adjusted/fixed video to."
@@ -971,7 +971,7 @@ Public Class frmAudioVideoTiming
         End If
     End Sub
 
-    Private Sub tsCmbAudioBitrate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsCmbAudioBitDepth.Click
+    Private Sub tsCmbAudioBitDepth_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsCmbAudioBitDepth.Click
 
     End Sub
     Private Sub tsCmbAudioBitDepth_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsCmbAudioBitDepth.SelectedIndexChanged
