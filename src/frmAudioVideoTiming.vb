@@ -105,8 +105,6 @@ Public Class frmAudioVideoTiming
             Application.DoEvents()
             ffmpegProcess.Start()
             errorReader = ffmpegProcess.StandardError
-            Dim stamp As Integer = Environment.TickCount
-            Dim working As Array = Nothing
             Do
 
                 Application.DoEvents()
@@ -117,9 +115,8 @@ Public Class frmAudioVideoTiming
                 ' index 12, right after "  Duration: ", and ends at the first comma. A matching
                 ' line with no comma gives IndexOf -1 and a negative Substring length; that throws
                 ' into the Catch and marks the probe failed.
-                If LCase(msgLine).Contains(LCase("duration:")) Then
-                    Dim commaIndex As Integer = 0
-                    commaIndex = msgLine.IndexOf(",")
+                If LCase(msgLine).Contains("duration:") Then
+                    Dim commaIndex As Integer = msgLine.IndexOf(",")
                     Dim durationText As String = msgLine.Substring(12, commaIndex - 12)
                     Dim input_Hours As String
                     Dim input_Minutes As String
@@ -131,16 +128,16 @@ Public Class frmAudioVideoTiming
                     ' whole-second value prints with no fraction and is shown unchanged.
                     If TimeSpan.TryParse(durationText, global_InputDuration) = True Then 'Try to parse the value
                         Dim durationParts() As String = Split(global_InputDuration.ToString, "0000")
-                        lblInputDuration.Text = "Duration: " & durationParts.GetValue(0).ToString
-                        tssLblLength.Text = "Length: " & durationParts.GetValue(0).ToString
+                        lblInputDuration.Text = "Duration: " & durationParts(0)
+                        tssLblLength.Text = "Length: " & durationParts(0)
 
                     ElseIf global_InputDuration.TotalMilliseconds <= 0 Then 'if parsing fails resort to manual extraction
 
                         ' Val turns each part into a number, so leading zeros are dropped:
                         ' "00:01:23.45" is shown as "0:1:23.45".
-                        input_Hours = Val((durationText.Substring(0, 2)))
-                        input_Minutes = Val((durationText.Substring(3, 2)))
-                        input_MilliSeconds = Val((durationText.Substring(6, 5))).ToString
+                        input_Hours = Val(durationText.Substring(0, 2))
+                        input_Minutes = Val(durationText.Substring(3, 2))
+                        input_MilliSeconds = Val(durationText.Substring(6, 5)).ToString
                         lblInputDuration.Text = "Duration: " & input_Hours & ":" & input_Minutes & ":" & input_MilliSeconds
                     Else
                         MessageBox.Show("I am not able to detect the duration of the video. Not much else I can do! :)", "  Duration Detection, a No Go", MessageBoxButtons.OK)
@@ -224,8 +221,8 @@ Public Class frmAudioVideoTiming
                 ' give "00:01:23.45".
                 If LCase(msgLine).Contains("duration:") Then
                     Dim lineParts() As String = Split(LCase(LTrim(msgLine)), ", ")
-                    lineParts = Split(lineParts.GetValue(0).ToString, "duration:")
-                    probe_DurationInTimeSpanFormat = Trim(lineParts.GetValue(1).ToString)
+                    lineParts = Split(lineParts(0), "duration:")
+                    probe_DurationInTimeSpanFormat = Trim(lineParts(1))
 
                     If TimeSpan.TryParse(probe_DurationInTimeSpanFormat, input_DurationPFF) = True Then 'Try to parse the value
                         tsBtnCancel.Enabled = True
@@ -233,17 +230,14 @@ Public Class frmAudioVideoTiming
 
                         Dim durationParts() As String = Split(input_DurationPFF.ToString, "0000")
 
-                        tssLblLength.Text = "Length: " & durationParts.GetValue(0).ToString
+                        tssLblLength.Text = "Length: " & durationParts(0)
                     ElseIf input_DurationPFF.TotalMilliseconds <= 0 Then 'if parsing fails resort to manual extraction
 
                         tsBtnCancel.Enabled = True
 
-                        Dim zz As String
-                        zz = probe_DurationInTimeSpanFormat
-
-                        input_Hours = Trim((zz.Substring(0, 2)))
-                        input_Minutes = (zz.Substring(3, 2))
-                        input_Seconds = (zz.Substring(6, 5))
+                        input_Hours = Trim(probe_DurationInTimeSpanFormat.Substring(0, 2))
+                        input_Minutes = probe_DurationInTimeSpanFormat.Substring(3, 2)
+                        input_Seconds = probe_DurationInTimeSpanFormat.Substring(6, 5)
                         input_DurationPFF = New TimeSpan(CInt(input_Hours), CInt(input_Minutes), CInt(input_Seconds))
 
                         tssLblLength.Text = "Length: " & input_DurationPFF.ToString
@@ -258,18 +252,18 @@ Public Class frmAudioVideoTiming
 
                 ElseIf msgLine.Contains("time=") Then
 
-                    Dim time_Indexlocation As Double 'Value to hold the index location of the word "time", in a string
+                    Dim time_Indexlocation As Integer 'Value to hold the index location of the word "time", in a string
 
                     ' Example progress line: "frame= 2000 fps=48 q=2.0 size= 9000kB
                     ' time=00:01:06.72 bitrate=1105.0kbits/s". Splitting the text from "time=" on
                     ' spaces gives "time=00:01:06.72", and splitting that on "=" gives
                     ' "00:01:06.72".
                     time_Indexlocation = msgLine.IndexOf("time=")
-                    Dim positionDescrip As Array = Split(msgLine.Substring(time_Indexlocation), " ")
+                    Dim positionDescrip() As String = Split(msgLine.Substring(time_Indexlocation), " ")
                     Dim position As String
 
-                    Dim positionParts As Array = Split(positionDescrip.GetValue(0).ToString, "=")
-                    position = positionParts.GetValue(1).ToString
+                    Dim positionParts() As String = Split(positionDescrip(0), "=")
+                    position = positionParts(1)
                     Dim getPosition As TimeSpan 'Used for the Parse
 
                     ' If the parse fails, the position keeps its previous value.
@@ -285,7 +279,7 @@ Public Class frmAudioVideoTiming
                     Else
                         ' Example: 66 of 83 seconds gives 0.795..., shown as 79%.
                         tsLblProgress.Text = "Progress: " & Int(Val(video_EncodingPositionInSeconds / video_EncodingDurationInSeconds) * 100) & "%"
-                        tssLblInternalPosition.Text = "Position: " & positionParts.GetValue(1).ToString
+                        tssLblInternalPosition.Text = "Position: " & positionParts(1)
                     End If
                 End If
 
@@ -480,8 +474,8 @@ Public Class frmAudioVideoTiming
 
                 If LCase(msgLine).Contains("duration:") Then
                     Dim lineParts() As String = Split(LCase(LTrim(msgLine)), ", ")
-                    lineParts = Split(lineParts.GetValue(0).ToString, "duration:")
-                    probe_DurationInTimeSpanFormat = Trim(lineParts.GetValue(1).ToString)
+                    lineParts = Split(lineParts(0), "duration:")
+                    probe_DurationInTimeSpanFormat = Trim(lineParts(1))
 
                     If TimeSpan.TryParse(probe_DurationInTimeSpanFormat, input_DurationPFF) = True Then 'Try to parse the value
                         tsBtnCancel.Enabled = True
@@ -489,17 +483,14 @@ Public Class frmAudioVideoTiming
 
                         Dim durationParts() As String = Split(input_DurationPFF.ToString, "0000")
 
-                        tssLblLength.Text = "Length: " & durationParts.GetValue(0).ToString
+                        tssLblLength.Text = "Length: " & durationParts(0)
                     ElseIf input_DurationPFF.TotalMilliseconds <= 0 Then 'if parsing fails resort to manual extraction
 
                         tsBtnCancel.Enabled = True
 
-                        Dim zz As String
-                        zz = probe_DurationInTimeSpanFormat
-
-                        input_Hours = Trim((zz.Substring(0, 2)))
-                        input_Minutes = (zz.Substring(3, 2))
-                        input_Seconds = (zz.Substring(6, 5))
+                        input_Hours = Trim(probe_DurationInTimeSpanFormat.Substring(0, 2))
+                        input_Minutes = probe_DurationInTimeSpanFormat.Substring(3, 2)
+                        input_Seconds = probe_DurationInTimeSpanFormat.Substring(6, 5)
                         input_DurationPFF = New TimeSpan(CInt(input_Hours), CInt(input_Minutes), CInt(input_Seconds))
 
                         tssLblLength.Text = "Length: " & input_DurationPFF.ToString
@@ -512,14 +503,14 @@ Public Class frmAudioVideoTiming
 
                 ElseIf msgLine.Contains("time=") Then
 
-                    Dim time_Indexlocation As Double 'Value to hold the index location of the word "time", in a string
+                    Dim time_Indexlocation As Integer 'Value to hold the index location of the word "time", in a string
 
                     time_Indexlocation = msgLine.IndexOf("time=")
-                    Dim positionDescrip As Array = Split(msgLine.Substring(time_Indexlocation), " ")
+                    Dim positionDescrip() As String = Split(msgLine.Substring(time_Indexlocation), " ")
                     Dim position As String
 
-                    Dim positionParts As Array = Split(positionDescrip.GetValue(0).ToString, "=")
-                    position = positionParts.GetValue(1).ToString
+                    Dim positionParts() As String = Split(positionDescrip(0), "=")
+                    position = positionParts(1)
                     Dim getPosition As TimeSpan 'Used for the Parse
 
                     If TimeSpan.TryParse(position, getPosition) = True Then
@@ -531,7 +522,7 @@ Public Class frmAudioVideoTiming
                     Else
                         lblProgress.Text = "Progress: " & Int(Val(video_EncodingPositionInSeconds / video_EncodingDurationInSeconds) * 100) & "%"
                         tsLblProgress.Text = "Progress: " & Int(Val(video_EncodingPositionInSeconds / video_EncodingDurationInSeconds) * 100) & "%"
-                        tssLblInternalPosition.Text = "Position: " & positionParts.GetValue(1).ToString
+                        tssLblInternalPosition.Text = "Position: " & positionParts(1)
                     End If
                 End If
 
@@ -738,8 +729,6 @@ Public Class frmAudioVideoTiming
             Dim probeInputFile As String = ("-i " & videoSource_PathFormatted)
             ' Synchronous; it returns once ffprobe's stderr has been fully read.
             source_ProbingInputFile(probeInputFile, txtOutput, lblInputDuration)
-
-            Dim ff() As String = Split(global_InputDuration.ToString, "0000")
 
         End If
 
