@@ -93,7 +93,7 @@ Public Class frmAudioVideoTiming
             If Not ffmpegProcess Is Nothing Then ffmpegProcess.Dispose()
             ffmpegProcess = New System.Diagnostics.Process()
             ' A new Process replaces the one in ffmpegProcess, so Cancel now targets this probe.
-            ffmpegProcess.StartInfo.FileName = Application.StartupPath & "\ffprobe.exe"
+            ffmpegProcess.StartInfo.FileName = ffmpegProbePath
             ffmpegProcess.StartInfo.Arguments = inputCommand
             ' Exited is raised only when EnableRaisingEvents is True.
             ffmpegProcess.EnableRaisingEvents = True
@@ -190,7 +190,7 @@ Public Class frmAudioVideoTiming
 
             If Not ffmpegProcess Is Nothing Then ffmpegProcess.Dispose()
             ffmpegProcess = New System.Diagnostics.Process()
-            ffmpegProcess.StartInfo.FileName = Application.StartupPath & "\ffmpeg.exe"
+            ffmpegProcess.StartInfo.FileName = ffmpegPath
             ffmpegProcess.StartInfo.Arguments = extractionCommand
             ffmpegProcess.EnableRaisingEvents = True
             ffmpegProcess.StartInfo.CreateNoWindow = True
@@ -447,7 +447,7 @@ Public Class frmAudioVideoTiming
             Dim errorReader As System.IO.StreamReader
             ffmpegProcess = New System.Diagnostics.Process()
             AddHandler ffmpegProcess.Exited, AddressOf encoding_FinishedEvent
-            ffmpegProcess.StartInfo.FileName = Application.StartupPath & "\ffmpeg.exe"
+            ffmpegProcess.StartInfo.FileName = ffmpegPath
             ffmpegProcess.StartInfo.Arguments = extractionCommand
             ffmpegProcess.EnableRaisingEvents = True
             ffmpegProcess.StartInfo.CreateNoWindow = True
