@@ -36,6 +36,9 @@ Friend NotInheritable Class FormDriver
             settings(setting.Name) = ComponentModel.TypeDescriptor.GetConverter(setting.PropertyType).ConvertFromInvariantString(CStr(setting.DefaultValue))
         Next
         settings.Save()
+        ' Mono's file dialogs open in the folder they were last in or, when that is gone, in the
+        ' Desktop folder, and refuse a typed path while the folder they show is missing.
+        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", IO.Path.GetTempPath())
         stepper.Start()
         answerer.Start()
     End Sub
