@@ -37,8 +37,9 @@ Friend NotInheritable Class FormDriver
         Next
         settings.Save()
         ' Mono's file dialogs open in the folder they were last in or, when that is gone, in the
-        ' Desktop folder, and refuse a typed path while the folder they show is missing.
-        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", IO.Path.GetTempPath())
+        ' Desktop folder, and refuse a typed path while the folder they show is missing. The clips'
+        ' folder holds no picture: on a picture, the dialog's thumbnail thread deadlocks its close.
+        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", Clips.Folder)
         stepper.Start()
         answerer.Start()
     End Sub
